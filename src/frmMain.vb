@@ -28,6 +28,7 @@ Public Class FrmMain
     ' Configuration existante ?
     If Not System.IO.File.Exists(defs.ConfigFile) Then
       If frmSettings.ShowDialog() = DialogResult.Cancel Then
+        _forceClose = True
         Application.Exit()
         Exit Sub
       End If
