@@ -20,6 +20,7 @@ Partial Class frmEnterDates
     '
     'dtpStartDate
     '
+    Me.dtpStartDate.Format = System.Windows.Forms.DateTimePickerFormat.Short
     Me.dtpStartDate.Location = New System.Drawing.Point(118, 12)
     '
     'lblEndDate
@@ -29,6 +30,7 @@ Partial Class frmEnterDates
     '
     'dtpEndDate
     '
+    Me.dtpEndDate.Format = System.Windows.Forms.DateTimePickerFormat.Short
     Me.dtpEndDate.Location = New System.Drawing.Point(118, 38)
     '
     'btnOK
