@@ -10,7 +10,7 @@ Public Class FrmMain
 
   Private _forceClose As Boolean = False
   Private WithEvents _timer1 As New Timer
-  Private Shared WM_QUERYENDSESSION As Integer = 17
+  Private Const WM_QUERYENDSESSION As Integer = &H11
 
 
   ''' <summary>
