@@ -94,10 +94,7 @@ Public Class FrmMain
   ''' Redémarrer le timer
   ''' </summary>
   Private Sub StartTimer()
-    Dim ts As TimeSpan
-
-    ts = New TimeSpan(defs.Cfg.AutoLaunchTime, 0, 0)
-    _timer1.Interval = MillisecondsToNextTargetTime(ts)
+    _timer1.Interval = MillisecondsToNextTargetTime(New TimeSpan(defs.Cfg.AutoLaunchTime, 0, 0))
     _timer1.Start()
   End Sub
 
